@@ -74,10 +74,10 @@ namespace OfficeIntegration.Common.TaskRunner
         {
             CheckForDisposed();
 
-            // Only a Running runner moves to StopPending; otherwise this call has no effect.
+            // Only a Running runner moves to Stopping; otherwise this call has no effect.
             TaskRunningState originalTaskState = (TaskRunningState)Interlocked.CompareExchange(
                 ref taskState,
-                (int)TaskRunningState.StopPending,
+                (int)TaskRunningState.Stopping,
                 (int)TaskRunningState.Running );
 
             if ( originalTaskState == TaskRunningState.Running )
@@ -96,9 +96,9 @@ namespace OfficeIntegration.Common.TaskRunner
 
         private async Task TaskRunnerLoopEntryPoint()
         {
-            // StopPending is only checked between runs, so a stop takes effect after the current
+            // Stopping is only checked between runs, so a stop takes effect after the current
             // action and delay.
-            while ( !cancellationTokenSource.IsCancellationRequested && taskState != (int)TaskRunningState.StopPending )
+            while ( !cancellationTokenSource.IsCancellationRequested && taskState != (int)TaskRunningState.Stopping )
             {
                 try
                 {

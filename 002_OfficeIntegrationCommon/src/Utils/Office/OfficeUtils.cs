@@ -58,7 +58,7 @@ namespace OfficeIntegration.Common.Utils.Office
             var fileVersion = FileVersionHelper.GetFileVersion( exePath );
             return new OutlookInstallationInfo(
                 installationPath,
-                registryView == RegistryView.Registry32 ? OfficeInstallationKind.Office86 : OfficeInstallationKind.Office64,
+                registryView == RegistryView.Registry32 ? OfficeInstallationKind.X86 : OfficeInstallationKind.X64,
                 versionString,
                 fileVersion );
         }
