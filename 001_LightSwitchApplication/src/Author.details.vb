@@ -381,7 +381,7 @@ Public NotInheritable Class Author
             ''' setter and change hook. The public accessors and the PropertySet both look items
             ''' up by this shared object.
             ''' </summary>
-            <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.LightSwitch.BuildTasks.CodeGen", "10.0.0.0"), _
+            <Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.LightSwitch.BuildTasks.CodeGen", "10.0.0.0"), _
              Global.System.Diagnostics.DebuggerBrowsableAttribute(Global.System.Diagnostics.DebuggerBrowsableState.Never)> _
             Public Shared ReadOnly Id As Global.Microsoft.LightSwitch.Details.Framework.EntityStorageProperty(Of Author, Author.DetailsClass, Integer).Entry = _
                 New Global.Microsoft.LightSwitch.Details.Framework.EntityStorageProperty(Of Author, Author.DetailsClass, Integer).Entry("Id", New Global.Microsoft.LightSwitch.Details.Framework.Base.DetailsStub(Of Author.DetailsClass, Global.Microsoft.LightSwitch.Details.Framework.EntityStorageProperty(Of Author, Author.DetailsClass, Integer).Data)(AddressOf _Id_Stub), _
@@ -391,7 +391,7 @@ Public NotInheritable Class Author
                     AddressOf _Id_SetImplementationValue, _
                     AddressOf _Id_OnValueChanged)
 
-            <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.LightSwitch.BuildTasks.CodeGen", "10.0.0.0"), _
+            <Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.LightSwitch.BuildTasks.CodeGen", "10.0.0.0"), _
              Global.System.Diagnostics.DebuggerBrowsableAttribute(Global.System.Diagnostics.DebuggerBrowsableState.Never)> _
             Public Shared ReadOnly FirstName As Global.Microsoft.LightSwitch.Details.Framework.EntityStorageProperty(Of Author, Author.DetailsClass, String).Entry = _
                 New Global.Microsoft.LightSwitch.Details.Framework.EntityStorageProperty(Of Author, Author.DetailsClass, String).Entry("FirstName", New Global.Microsoft.LightSwitch.Details.Framework.Base.DetailsStub(Of Author.DetailsClass, Global.Microsoft.LightSwitch.Details.Framework.EntityStorageProperty(Of Author, Author.DetailsClass, String).Data)(AddressOf _FirstName_Stub), _
@@ -401,7 +401,7 @@ Public NotInheritable Class Author
                     AddressOf _FirstName_SetImplementationValue, _
                     AddressOf _FirstName_OnValueChanged)
 
-            <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.LightSwitch.BuildTasks.CodeGen", "10.0.0.0"), _
+            <Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.LightSwitch.BuildTasks.CodeGen", "10.0.0.0"), _
              Global.System.Diagnostics.DebuggerBrowsableAttribute(Global.System.Diagnostics.DebuggerBrowsableState.Never)> _
             Public Shared ReadOnly LastName As Global.Microsoft.LightSwitch.Details.Framework.EntityStorageProperty(Of Author, Author.DetailsClass, String).Entry = _
                 New Global.Microsoft.LightSwitch.Details.Framework.EntityStorageProperty(Of Author, Author.DetailsClass, String).Entry("LastName", New Global.Microsoft.LightSwitch.Details.Framework.Base.DetailsStub(Of Author.DetailsClass, Global.Microsoft.LightSwitch.Details.Framework.EntityStorageProperty(Of Author, Author.DetailsClass, String).Data)(AddressOf _LastName_Stub), _
@@ -411,7 +411,7 @@ Public NotInheritable Class Author
                     AddressOf _LastName_SetImplementationValue, _
                     AddressOf _LastName_OnValueChanged)
 
-            <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.LightSwitch.BuildTasks.CodeGen", "10.0.0.0"), _
+            <Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.LightSwitch.BuildTasks.CodeGen", "10.0.0.0"), _
              Global.System.Diagnostics.DebuggerBrowsableAttribute(Global.System.Diagnostics.DebuggerBrowsableState.Never)> _
             Public Shared ReadOnly Email As Global.Microsoft.LightSwitch.Details.Framework.EntityStorageProperty(Of Author, Author.DetailsClass, String).Entry = _
                 New Global.Microsoft.LightSwitch.Details.Framework.EntityStorageProperty(Of Author, Author.DetailsClass, String).Entry("Email", New Global.Microsoft.LightSwitch.Details.Framework.Base.DetailsStub(Of Author.DetailsClass, Global.Microsoft.LightSwitch.Details.Framework.EntityStorageProperty(Of Author, Author.DetailsClass, String).Data)(AddressOf _Email_Stub), _
@@ -421,7 +421,7 @@ Public NotInheritable Class Author
                     AddressOf _Email_SetImplementationValue, _
                     AddressOf _Email_OnValueChanged)
 
-            <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.LightSwitch.BuildTasks.CodeGen", "10.0.0.0"), _
+            <Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.LightSwitch.BuildTasks.CodeGen", "10.0.0.0"), _
              Global.System.Diagnostics.DebuggerBrowsableAttribute(Global.System.Diagnostics.DebuggerBrowsableState.Never)> _
             Public Shared ReadOnly PhoneNumber As Global.Microsoft.LightSwitch.Details.Framework.EntityStorageProperty(Of Author, Author.DetailsClass, String).Entry = _
                 New Global.Microsoft.LightSwitch.Details.Framework.EntityStorageProperty(Of Author, Author.DetailsClass, String).Entry("PhoneNumber", New Global.Microsoft.LightSwitch.Details.Framework.Base.DetailsStub(Of Author.DetailsClass, Global.Microsoft.LightSwitch.Details.Framework.EntityStorageProperty(Of Author, Author.DetailsClass, String).Data)(AddressOf _PhoneNumber_Stub), _
@@ -435,7 +435,7 @@ Public NotInheritable Class Author
             ''' A computed Entry takes only a stub, a validator and a compute function. It has
             ''' no setter, which matches the read-only DisplayName on Author.
             ''' </summary>
-            <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.LightSwitch.BuildTasks.CodeGen", "10.0.0.0"), _
+            <Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.LightSwitch.BuildTasks.CodeGen", "10.0.0.0"), _
              Global.System.Diagnostics.DebuggerBrowsableAttribute(Global.System.Diagnostics.DebuggerBrowsableState.Never)> _
             Public Shared ReadOnly DisplayName As Global.Microsoft.LightSwitch.Details.Framework.EntityComputedProperty(Of Author, Author.DetailsClass, String).Entry = _
                 New Global.Microsoft.LightSwitch.Details.Framework.EntityComputedProperty(Of Author, Author.DetailsClass, String).Entry("DisplayName", New Global.Microsoft.LightSwitch.Details.Framework.Base.DetailsStub(Of Author.DetailsClass, Global.Microsoft.LightSwitch.Details.Framework.EntityComputedProperty(Of Author, Author.DetailsClass, String).Data)(AddressOf _DisplayName_Stub), _
@@ -446,14 +446,14 @@ Public NotInheritable Class Author
             ''' A collection Entry takes a stub, a typed list of referenced entities and the
             ''' untyped collection from the implementation.
             ''' </summary>
-            <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.LightSwitch.BuildTasks.CodeGen", "10.0.0.0"), _
+            <Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.LightSwitch.BuildTasks.CodeGen", "10.0.0.0"), _
              Global.System.Diagnostics.DebuggerBrowsableAttribute(Global.System.Diagnostics.DebuggerBrowsableState.Never)> _
             Public Shared ReadOnly Books As Global.Microsoft.LightSwitch.Details.Framework.EntityCollectionProperty(Of Author, Author.DetailsClass, Book).Entry = _
                 New Global.Microsoft.LightSwitch.Details.Framework.EntityCollectionProperty(Of Author, Author.DetailsClass, Book).Entry("Books", New Global.Microsoft.LightSwitch.Details.Framework.Base.DetailsStub(Of Author.DetailsClass, Global.Microsoft.LightSwitch.Details.Framework.EntityCollectionProperty(Of Author, Author.DetailsClass, Book).Data)(AddressOf _Books_Stub), _
                     AddressOf _Books_GetReferencedEntities, _
                     AddressOf _Books_GetEntityCollection)
 
-            <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.LightSwitch.BuildTasks.CodeGen", "10.0.0.0"), _
+            <Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.LightSwitch.BuildTasks.CodeGen", "10.0.0.0"), _
              Global.System.Diagnostics.DebuggerBrowsableAttribute(Global.System.Diagnostics.DebuggerBrowsableState.Never)> _
             Public Shared ReadOnly Appointments As Global.Microsoft.LightSwitch.Details.Framework.EntityCollectionProperty(Of Author, Author.DetailsClass, Appointment).Entry = _
                 New Global.Microsoft.LightSwitch.Details.Framework.EntityCollectionProperty(Of Author, Author.DetailsClass, Appointment).Entry("Appointments", New Global.Microsoft.LightSwitch.Details.Framework.Base.DetailsStub(Of Author.DetailsClass, Global.Microsoft.LightSwitch.Details.Framework.EntityCollectionProperty(Of Author, Author.DetailsClass, Appointment).Data)(AddressOf _Appointments_Stub), _
