@@ -53,24 +53,17 @@ Public Class DataServiceTests
     End Function
 
     <Fact>
-    Public Sub Save_RefusesAppointmentThatEndsWhenItStarts()
+    Public Sub Save_RefusesAppointmentsWhoseTimesAreOutOfOrder()
         AddAppointment(#10:00:00 AM#, #10:00:00 AM#)
-
-        Dim refusal = Assert.Throws(Of InvalidOperationException)(Sub() data.SaveChanges())
-
-        Assert.Contains("Appointment.StartTime: Start time cannot be after end time.", refusal.Message)
-        Assert.DoesNotContain("EndTime", refusal.Message)
+        Dim sameTime = Assert.Throws(Of InvalidOperationException)(Sub() data.SaveChanges())
+        Assert.Contains("Appointment.StartTime: Start time cannot be after end time.", sameTime.Message)
+        Assert.DoesNotContain("EndTime", sameTime.Message)
         Assert.Equal(0, data.Appointments.Single().Id)
-    End Sub
 
-    <Fact>
-    Public Sub Save_RefusesAppointmentThatEndsBeforeItStarts()
-        AddAppointment(#10:00:00 AM#, #9:30:00 AM#)
-
-        Dim refusal = Assert.Throws(Of InvalidOperationException)(Sub() data.SaveChanges())
-
-        Assert.Contains("Appointment.StartTime: Start time cannot be after end time.", refusal.Message)
-        Assert.Contains("Appointment.EndTime: End time cannot be before start time.", refusal.Message)
+        data.Appointments.Single().EndTime = #9:30:00 AM#
+        Dim endsBefore = Assert.Throws(Of InvalidOperationException)(Sub() data.SaveChanges())
+        Assert.Contains("Appointment.StartTime: Start time cannot be after end time.", endsBefore.Message)
+        Assert.Contains("Appointment.EndTime: End time cannot be before start time.", endsBefore.Message)
     End Sub
 
     <Fact>
