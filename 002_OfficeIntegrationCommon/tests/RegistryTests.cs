@@ -23,6 +23,7 @@ namespace OfficeIntegration.Common.Tests
         public Dictionary<string, int> Limits { get; set; }
         public List<string> Tags { get; set; }
         public int[] Numbers { get; set; }
+        public IList<Inner> Extra { get; set; }
     }
 
     public class Inner
@@ -55,7 +56,8 @@ namespace OfficeIntegration.Common.Tests
                 Inner = new Inner { Enabled = true, Interval = TimeSpan.FromMinutes( 90 ) },
                 Limits = new Dictionary<string, int> { { "a", 1 }, { "b", 2 } },
                 Tags = new List<string> { "x", "y", "z" },
-                Numbers = new[] { 4, 5, 6 }
+                Numbers = new[] { 4, 5, 6 },
+                Extra = new List<Inner> { new Inner { Enabled = true, Interval = TimeSpan.FromSeconds( 5 ) } }
             };
 
             serializer.Serialize( RegistryHive.CurrentUser, keyName + "\\Settings", saved );
@@ -70,6 +72,7 @@ namespace OfficeIntegration.Common.Tests
             // Items come back in the order that the registry lists them.
             Assert.Equal( saved.Tags, loaded.Tags.OrderBy( tag => tag ) );
             Assert.Equal( saved.Numbers, loaded.Numbers.OrderBy( number => number ) );
+            Assert.Equal( TimeSpan.FromSeconds( 5 ), Assert.Single( loaded.Extra ).Interval );
         }
 
         [Fact]

@@ -321,9 +321,9 @@ namespace OfficeIntegration.Common.Configuration
                 return toArrayMethodInfo.Invoke(list, null);
             }
 
-            var methodInfo = targetType.GetMethod("Add");
             var itemType = targetType.GenericTypeArguments[0];
             var collection = TypeHelper.CreateCollection(targetType);
+            var methodInfo = collection.GetType().GetMethod("Add");
 
             // value items are stored as registry values, other items as sub keys
             if (TypeHelper.IsValue(itemType))
