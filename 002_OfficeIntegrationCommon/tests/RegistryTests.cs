@@ -24,6 +24,7 @@ namespace OfficeIntegration.Common.Tests
         public List<string> Tags { get; set; }
         public int[] Numbers { get; set; }
         public IList<Inner> Extra { get; set; }
+        public IReadOnlyDictionary<string, Inner> Named { get; set; }
     }
 
     public class Inner
@@ -52,12 +53,13 @@ namespace OfficeIntegration.Common.Tests
             {
                 Name = "main",
                 Count = 7,
-                Created = new DateTime( 2024, 5, 1, 10, 30, 15, 123 ),
+                Created = new DateTime( 2024, 5, 1, 10, 30, 15, 123, DateTimeKind.Utc ),
                 Inner = new Inner { Enabled = true, Interval = TimeSpan.FromMinutes( 90 ) },
                 Limits = new Dictionary<string, int> { { "a", 1 }, { "b", 2 } },
                 Tags = new List<string> { "x", "y", "z" },
                 Numbers = new[] { 4, 5, 6 },
-                Extra = new List<Inner> { new Inner { Enabled = true, Interval = TimeSpan.FromSeconds( 5 ) } }
+                Extra = Enumerable.Range( 0, 12 ).Select( i => new Inner { Interval = TimeSpan.FromSeconds( i ) } ).ToList(),
+                Named = new Dictionary<string, Inner> { { "n", new Inner { Enabled = true } } }
             };
 
             serializer.Serialize( RegistryHive.CurrentUser, keyName + "\\Settings", saved );
@@ -66,13 +68,25 @@ namespace OfficeIntegration.Common.Tests
             Assert.Equal( "main", loaded.Name );
             Assert.Equal( 7, loaded.Count );
             Assert.Equal( saved.Created, loaded.Created );
+            Assert.Equal( DateTimeKind.Utc, loaded.Created.Kind );
             Assert.True( loaded.Inner.Enabled );
             Assert.Equal( TimeSpan.FromMinutes( 90 ), loaded.Inner.Interval );
             Assert.Equal( saved.Limits.OrderBy( p => p.Key ), loaded.Limits.OrderBy( p => p.Key ) );
-            // Items come back in the order that the registry lists them.
-            Assert.Equal( saved.Tags, loaded.Tags.OrderBy( tag => tag ) );
-            Assert.Equal( saved.Numbers, loaded.Numbers.OrderBy( number => number ) );
-            Assert.Equal( TimeSpan.FromSeconds( 5 ), Assert.Single( loaded.Extra ).Interval );
+            Assert.Equal( saved.Tags, loaded.Tags );
+            Assert.Equal( saved.Numbers, loaded.Numbers );
+            Assert.Equal( saved.Extra.Select( inner => inner.Interval ), loaded.Extra.Select( inner => inner.Interval ) );
+            Assert.True( loaded.Named[ "n" ].Enabled );
+
+            // Saving again with fewer entries leaves none of the removed ones behind.
+            saved.Limits.Remove( "b" );
+            saved.Tags.RemoveAt( 2 );
+            saved.Extra.RemoveAt( 11 );
+            serializer.Serialize( RegistryHive.CurrentUser, keyName + "\\Settings", saved );
+            loaded = serializer.Deserialize<Settings>( RegistryHive.CurrentUser, keyName + "\\Settings" );
+
+            Assert.Equal( new[] { "a" }, loaded.Limits.Keys );
+            Assert.Equal( saved.Tags, loaded.Tags );
+            Assert.Equal( 11, loaded.Extra.Count );
         }
 
         [Fact]

@@ -30,6 +30,7 @@ namespace OfficeIntegration.Common.Tests
             Assert.IsType<Collection<int>>( TypeHelper.CreateCollection( typeof( Collection<int> ) ) );
             Assert.IsType<List<int>>( TypeHelper.CreateCollection( typeof( IList<int> ) ) );
             Assert.IsType<List<string>>( TypeHelper.CreateCollection( typeof( ICollection ) ) );
+            Assert.IsType<HashSet<int>>( TypeHelper.CreateCollection( typeof( HashSet<int> ) ) );
             Assert.Throws<ArgumentException>( () => TypeHelper.CreateCollection( typeof( ReadOnlyCollectionBase ) ) );
 
             Assert.IsType<SortedList<int, bool>>( TypeHelper.CreateDictionary( typeof( SortedList<int, bool> ) ) );

@@ -16,11 +16,11 @@ namespace OfficeIntegration.Common.Configuration
         /// Concrete types are built by their parameterless constructor; interfaces map to List of
         /// the first generic argument, or of string when not generic.
         /// </summary>
-        public static ICollection CreateCollection( Type collectionType )
+        public static IEnumerable CreateCollection( Type collectionType )
         {
             if ( collectionType.IsAbstract == false )
             {
-                return (ICollection)Activator.CreateInstance( collectionType );
+                return (IEnumerable)Activator.CreateInstance( collectionType );
             }
             else if ( collectionType.IsInterface )
             {
@@ -37,7 +37,7 @@ namespace OfficeIntegration.Common.Configuration
                 }
 
                 Type genericType = typeof( List<> ).MakeGenericType( itemType );
-                return (ICollection)Activator.CreateInstance( genericType );
+                return (IEnumerable)Activator.CreateInstance( genericType );
             }
 
             // Abstract classes are neither constructible nor interfaces, so they are rejected.

@@ -2,6 +2,7 @@ namespace OfficeIntegration.Common.Configuration
 {
     using System;
     using System.Collections;
+    using System.Globalization;
     using System.Linq;
     using System.Reflection;
 
@@ -61,9 +62,9 @@ namespace OfficeIntegration.Common.Configuration
                     var valueName = path.Substring(valueNamePos + 1);
                     var registryPath = path.Substring(0, valueNamePos);
 
-                    // The parent key is opened writable; if it does not exist, OpenSubKey returns
+                    // The parent key is opened read-only; if it does not exist, OpenSubKey returns
                     // null and LoadObject falls back to the default value.
-                    using (var registryKey = itemKey.OpenSubKey(registryPath, true))
+                    using (var registryKey = itemKey.OpenSubKey(registryPath))
                     {
                         return (T)this.LoadObject(registryKey, valueName, typeof(T), defaultValue);
                     }
@@ -117,6 +118,13 @@ namespace OfficeIntegration.Common.Configuration
             }
             else
             {
+                // A collection's old key is dropped first, so entries removed since the last save
+                // do not come back.
+                if (data is IEnumerable)
+                {
+                    registryKey.DeleteSubKeyTree(name, false);
+                }
+
                 using (var subKey = registryKey.CreateSubKey(name))
                 {
                     // The dictionary check must come before the IEnumerable one, since every
@@ -258,6 +266,12 @@ namespace OfficeIntegration.Common.Configuration
                 return null;
             }
 
+            // Read back as FormatData wrote it, so a UTC or local time keeps its kind.
+            if (targetType == typeof(DateTime))
+            {
+                return DateTime.Parse((string)registryValue, CultureInfo.InvariantCulture, DateTimeStyles.RoundtripKind);
+            }
+
             return TypeHelper.ChangeType(registryValue, targetType);
         }
 
@@ -268,14 +282,14 @@ namespace OfficeIntegration.Common.Configuration
                 return null;
             }
 
-            // Entries are set through the indexer instead of Add, so a repeated key overwrites
-            // rather than throwing.
-            var indexerProperty = targetType.GetProperty("Item");
             // Only generic dictionaries with two type arguments, key then value, are supported
             // here.
             var keyType = targetType.GenericTypeArguments[0];
             var valueType = targetType.GenericTypeArguments[1];
             var dictionary = TypeHelper.CreateDictionary(targetType);
+            // Entries are set through the indexer instead of Add, so a repeated key overwrites
+            // rather than throwing.
+            var indexerProperty = dictionary.GetType().GetProperty("Item");
 
             //we now know for sure that the keys have to be values, otherwise the serializer would not have
             //treated it as a dictionary
@@ -328,9 +342,8 @@ namespace OfficeIntegration.Common.Configuration
             // value items are stored as registry values, other items as sub keys
             if (TypeHelper.IsValue(itemType))
             {
-                // Items come back in the order the registry enumerates the names, not necessarily
-                // their saved index order.
-                foreach (var valueName in registryKey.GetValueNames())
+                // Items are read in their saved index order, whatever order the registry lists them.
+                foreach (var valueName in registryKey.GetValueNames().OrderBy(int.Parse))
                 {
                     var collectionValue = this.LoadObject(registryKey, valueName, itemType, null);
                     methodInfo.Invoke(collection, new[] { collectionValue });
@@ -338,7 +351,7 @@ namespace OfficeIntegration.Common.Configuration
             }
             else
             {
-                foreach (var subKeyName in registryKey.GetSubKeyNames())
+                foreach (var subKeyName in registryKey.GetSubKeyNames().OrderBy(int.Parse))
                 {
                     var collectionValue = this.LoadObject(registryKey, subKeyName, itemType, null);
                     methodInfo.Invoke(collection, new[] { collectionValue });
