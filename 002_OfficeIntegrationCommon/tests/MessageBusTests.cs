@@ -20,6 +20,7 @@ namespace OfficeIntegration.Common.Tests
         public List<string> Received { get; } = new List<string>();
         public bool Fail { get; set; }
         public bool CountWeak { get; set; }
+        public Action OnConsume { get; set; }
 
         public void Consume( TextMessage message )
         {
@@ -34,6 +35,7 @@ namespace OfficeIntegration.Common.Tests
             }
 
             Received.Add( message.Text );
+            OnConsume?.Invoke();
         }
     }
 
@@ -52,6 +54,18 @@ namespace OfficeIntegration.Common.Tests
                 bus.Publish( new TextMessage { Text = "two" } );
 
                 Assert.Equal( new[] { "one" }, listener.Received );
+
+                // A listener that removes itself while the message is delivered.
+                var once = new Listener();
+                var other = new Listener();
+                once.OnConsume = () => bus.RemoveListener( once );
+                bus.AddListener( once );
+                bus.AddListener( other );
+                bus.Publish( new TextMessage { Text = "three" } );
+                bus.Publish( new TextMessage { Text = "four" } );
+
+                Assert.Equal( new[] { "three" }, once.Received );
+                Assert.Equal( new[] { "three", "four" }, other.Received );
                 Assert.Throws<ArgumentNullException>( () => bus.Publish<TextMessage>( null ) );
                 Assert.Throws<ArgumentNullException>( () => bus.AddListener<TextMessage>( null ) );
             }
@@ -110,6 +124,10 @@ namespace OfficeIntegration.Common.Tests
             second.AddListener( secondListener );
             disposed.AddListener( disposedListener );
             disposed.Dispose();
+            // A bus disposed by its own listener during the broadcast.
+            var closing = new MessageBus();
+            var closingListener = new Listener { OnConsume = () => closing.Dispose() };
+            closing.AddListener( closingListener );
 
             MessageBus.PublishWide( new TextMessage { Text = "all" } );
             first.Dispose();
@@ -118,6 +136,7 @@ namespace OfficeIntegration.Common.Tests
             Assert.Equal( new[] { "all" }, firstListener.Received );
             Assert.Equal( new[] { "all" }, secondListener.Received );
             Assert.Empty( disposedListener.Received );
+            Assert.Equal( new[] { "all" }, closingListener.Received );
         }
 
         [Fact]

@@ -1,6 +1,7 @@
 using System;
 using System.Collections.Concurrent;
 using System.Collections.Generic;
+using System.Linq;
 using Hosting.Internal.Utils;
 using NLog;
 
@@ -21,12 +22,18 @@ namespace OfficeIntegration.Common.Messaging
         }
 
         /// <summary>
-        /// Sends to every live bus; the static set is read without its lock, so a bus created or
-        /// disposed concurrently can make enumeration throw.
+        /// Sends to every bus live when it starts; the static set is copied under its lock, so a
+        /// bus may be created or disposed meanwhile.
         /// </summary>
         public static void PublishWide<T>( T message ) where T : IMessage
         {
-            foreach ( var bus in instances )
+            MessageBus[] buses;
+            lock ( instances )
+            {
+                buses = instances.ToArray();
+            }
+
+            foreach ( var bus in buses )
             {
                 bus.Publish( message );
             }
@@ -76,9 +83,15 @@ namespace OfficeIntegration.Common.Messaging
             {
                 var itemsToRemove = new List<object>();
 
-                // Enumerating the SynchronizedCollection holds its lock, so a listener adding or
-                // removing on this bus from the same thread is allowed but blocks other threads.
-                foreach ( var item in collection )
+                // Listeners are copied under the collection's lock, so a listener may be added or
+                // removed, from any thread, while the message is delivered.
+                object[] items;
+                lock ( collection.SyncRoot )
+                {
+                    items = collection.ToArray();
+                }
+
+                foreach ( var item in items )
                 {
                     try
                     {
