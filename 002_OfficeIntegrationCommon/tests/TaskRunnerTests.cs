@@ -106,5 +106,29 @@ namespace OfficeIntegration.Common.Tests
             runner.Dispose();
             Assert.Throws<ObjectDisposedException>( () => runner.Start() );
         }
+
+        [Fact]
+        public void Repeat_DisposeWaitsForTheRunningAction()
+        {
+            var runs = 0;
+            var finished = false;
+            var second = new ManualResetEventSlim();
+            var runner = new RepeatActionTaskRunner( new RepeatActionTaskInfo( TimeSpan.FromMilliseconds( 20 ), _ =>
+            {
+                if ( Interlocked.Increment( ref runs ) == 2 )
+                {
+                    second.Set();
+                    Thread.Sleep( 300 );
+                    finished = true;
+                }
+            } ) );
+
+            runner.Start();
+            Assert.True( second.Wait( TimeSpan.FromSeconds( 10 ) ) );
+            runner.Dispose();
+
+            Assert.True( finished );
+            Assert.Equal( 2, runs );
+        }
     }
 }

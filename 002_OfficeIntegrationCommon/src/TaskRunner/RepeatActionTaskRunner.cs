@@ -60,9 +60,9 @@ namespace OfficeIntegration.Common.TaskRunner
             if ( originalTaskState == TaskRunningState.Stopped )
             {
                 logger.Trace( "Starting background task" );
-                // StartNew with an async method returns the outer task, which ends at the first
-                // await, not when the loop ends.
-                taskRunnerLoopTask = Task.Factory.StartNew( TaskRunnerLoopEntryPoint );
+                // Unwrap gives the loop's own task, which ends when the loop ends, not at its first
+                // await.
+                taskRunnerLoopTask = Task.Factory.StartNew( TaskRunnerLoopEntryPoint ).Unwrap();
                 taskState = (int)TaskRunningState.Running;
             }
         }
