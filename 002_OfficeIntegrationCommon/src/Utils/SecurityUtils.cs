@@ -36,13 +36,15 @@ namespace OfficeIntegration.Common.Utils
             // "runas" makes the shell ask for elevation; declining the prompt makes Start throw.
             startInfo.Verb = "runas";
 
-            var process = new Process();
-            process.StartInfo = startInfo;
-            process.Start();
-            process.WaitForExit();
+            using ( var process = new Process() )
+            {
+                process.StartInfo = startInfo;
+                process.Start();
+                process.WaitForExit();
 
-            logger.Info( $"The {Path.GetFileName( exeFile )} application finished with {process.ExitCode} exit code." );
-            return process.ExitCode;
+                logger.Info( $"The {Path.GetFileName( exeFile )} application finished with {process.ExitCode} exit code." );
+                return process.ExitCode;
+            }
         }
 
         private static ILogger logger = LogManager.GetCurrentClassLogger();
