@@ -99,13 +99,13 @@ namespace OfficeIntegration.Common.Configuration
 
         public static bool IsEnumerable( Type typeToExamine )
         {
-            var enumeratorObjectType = new[]
+            var enumerableTypeToCheck = new[]
             {
                 typeof( IEnumerable<> ),
                 typeof( IEnumerable )
             };
 
-            return IsOfTypeOrDescendant( typeToExamine, enumeratorObjectType ) != null;
+            return IsOfTypeOrDescendant( typeToExamine, enumerableTypeToCheck ) != null;
         }
 
         public static bool IsDictionary( Type typeToExamine )
@@ -160,10 +160,8 @@ namespace OfficeIntegration.Common.Configuration
                 return actual;
             }
 
-            var typeInfo = actual.GetTypeInfo();
             // Only interfaces are searched, so base classes never match.
-            IEnumerable<Type> iType = typeInfo.ImplementedInterfaces;
-            return iType.FirstOrDefault( type => IsOfType( type, expected ) );
+            return actual.GetTypeInfo().ImplementedInterfaces.FirstOrDefault( type => IsOfType( type, expected ) );
         }
 
         private static bool IsOfType( Type examinedType, Type[] typeToCheckEquality )

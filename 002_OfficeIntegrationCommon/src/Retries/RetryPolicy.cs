@@ -34,8 +34,7 @@ namespace OfficeIntegration.Common.Retries
             {
                 try
                 {
-                    TResult result = await action();
-                    return result;
+                    return await action();
                 }
                 catch ( T ex )
                 {

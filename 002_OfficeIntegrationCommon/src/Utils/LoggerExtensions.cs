@@ -61,15 +61,15 @@ namespace OfficeIntegration.Common.Utils
         private static void LogOsVersionUsingEnvironment( ILogger logger )
         {
             logger.Info(
-                "OS Information: " + System.Environment.OSVersion.VersionString + " " + (System.Environment.Is64BitOperatingSystem == true ? "64" : "86") + "-bit." );
+                "OS Information: " + System.Environment.OSVersion.VersionString + " " + (System.Environment.Is64BitOperatingSystem ? "64" : "86") + "-bit." );
         }
 
         private static void LogOsVersionUsingRegistry( ILogger logger )
         {
-            using ( var currentVersionkey = RegistryHelper.OpenRegistryKey( "HKEY_LOCAL_MACHINE\\SOFTWARE\\Microsoft\\Windows NT\\CurrentVersion", writable: false ) )
+            using ( var currentVersionKey = RegistryHelper.OpenRegistryKey( "HKEY_LOCAL_MACHINE\\SOFTWARE\\Microsoft\\Windows NT\\CurrentVersion", writable: false ) )
             {
                 // GetValue returns null for a missing value, which interpolates as empty text.
-                logger.Info( $"OS Information: {currentVersionkey.GetValue( "ProductName" )} {currentVersionkey.GetValue( "BuildLabEx" )}." );
+                logger.Info( $"OS Information: {currentVersionKey.GetValue( "ProductName" )} {currentVersionKey.GetValue( "BuildLabEx" )}." );
             }
         }
     }
