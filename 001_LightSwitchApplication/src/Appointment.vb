@@ -302,8 +302,7 @@ Public NotInheritable Class Appointment
         ''' before its end time, is not allowed to be saved.
         ''' </summary>
         Private Shared Function __Appointment_AllowSaveWithErrors(ByVal e As Appointment) As Boolean
-            Dim allowSave As Boolean = false
-            Return allowSave
+            Return False
         End Function
         
         Public Sub New()
@@ -482,8 +481,7 @@ Public NotInheritable Class Appointment
             ''' Always False: Id, like every property of this entity, is never read-only.
             ''' </summary>
             Private Shared Function _Id_ComputeIsReadOnly(ByVal entity As Appointment) As Boolean
-                Dim isReadOnly As Boolean = false
-                Return isReadOnly
+                Return False
             End Function
             
             ''' <summary>
@@ -510,8 +508,7 @@ Public NotInheritable Class Appointment
             End Sub
             
             Private Shared Function _Subject_ComputeIsReadOnly(ByVal entity As Appointment) As Boolean
-                Dim isReadOnly As Boolean = false
-                Return isReadOnly
+                Return False
             End Function
             
             Private Shared Sub _Subject_Validate(ByVal entity As Appointment, ByVal results As Microsoft.LightSwitch.EntityValidationResultsBuilder)
@@ -535,8 +532,7 @@ Public NotInheritable Class Appointment
             End Sub
             
             Private Shared Function _StartTime_ComputeIsReadOnly(ByVal entity As Appointment) As Boolean
-                Dim isReadOnly As Boolean = false
-                Return isReadOnly
+                Return False
             End Function
             
             ''' <summary>
@@ -567,8 +563,7 @@ Public NotInheritable Class Appointment
             End Sub
             
             Private Shared Function _EndTime_ComputeIsReadOnly(ByVal entity As Appointment) As Boolean
-                Dim isReadOnly As Boolean = false
-                Return isReadOnly
+                Return False
             End Function
             
             ''' <summary>
@@ -596,8 +591,7 @@ Public NotInheritable Class Appointment
             End Sub
             
             Private Shared Function _Body_ComputeIsReadOnly(ByVal entity As Appointment) As Boolean
-                Dim isReadOnly As Boolean = false
-                Return isReadOnly
+                Return False
             End Function
             
             Private Shared Sub _Body_Validate(ByVal entity As Appointment, ByVal results As Microsoft.LightSwitch.EntityValidationResultsBuilder)
@@ -621,8 +615,7 @@ Public NotInheritable Class Appointment
             End Sub
             
             Private Shared Function _Location_ComputeIsReadOnly(ByVal entity As Appointment) As Boolean
-                Dim isReadOnly As Boolean = false
-                Return isReadOnly
+                Return False
             End Function
             
             Private Shared Sub _Location_Validate(ByVal entity As Appointment, ByVal results As Microsoft.LightSwitch.EntityValidationResultsBuilder)
@@ -646,8 +639,7 @@ Public NotInheritable Class Appointment
             End Sub
             
             Private Shared Function _MsgID_ComputeIsReadOnly(ByVal entity As Appointment) As Boolean
-                Dim isReadOnly As Boolean = false
-                Return isReadOnly
+                Return False
             End Function
             
             Private Shared Sub _MsgID_Validate(ByVal entity As Appointment, ByVal results As Microsoft.LightSwitch.EntityValidationResultsBuilder)
@@ -671,8 +663,7 @@ Public NotInheritable Class Appointment
             End Sub
             
             Private Shared Function _MsgSequence_ComputeIsReadOnly(ByVal entity As Appointment) As Boolean
-                Dim isReadOnly As Boolean = false
-                Return isReadOnly
+                Return False
             End Function
             
             Private Shared Sub _MsgSequence_Validate(ByVal entity As Appointment, ByVal results As Microsoft.LightSwitch.EntityValidationResultsBuilder)
@@ -696,8 +687,7 @@ Public NotInheritable Class Appointment
             End Sub
             
             Private Shared Function _Employee_ComputeIsReadOnly(ByVal entity As Appointment) As Boolean
-                Dim isReadOnly As Boolean = false
-                Return isReadOnly
+                Return False
             End Function
             
             Private Shared Sub _Employee_Validate(ByVal entity As Appointment, ByVal results As Microsoft.LightSwitch.EntityValidationResultsBuilder)
@@ -718,9 +708,8 @@ Public NotInheritable Class Appointment
             End Function
             
             Private Shared Sub _Employee_SetImplementationValue(ByVal instance As Appointment.DetailsClass, ByVal value As Employee)
-                ' The lambda writes the implementation side. The CType casts to the Employee
-                ' type the value already has.
-                instance.SetImplementationValue(Of Employee, Employee.DetailsClass)(PropertySetProperties.Employee, instance._Employee, Sub(i, ev) i.Employee = ev, CType(value,LightSwitchApplication.Employee))
+                ' The lambda writes the implementation side.
+                instance.SetImplementationValue(Of Employee, Employee.DetailsClass)(PropertySetProperties.Employee, instance._Employee, Sub(i, ev) i.Employee = ev, value)
             End Sub
             
             Private Shared Sub _Employee_Refresh(ByVal instance As Appointment.DetailsClass)
@@ -737,8 +726,7 @@ Public NotInheritable Class Appointment
             End Sub
             
             Private Shared Function _Author_ComputeIsReadOnly(ByVal entity As Appointment) As Boolean
-                Dim isReadOnly As Boolean = false
-                Return isReadOnly
+                Return False
             End Function
             
             Private Shared Sub _Author_Validate(ByVal entity As Appointment, ByVal results As Microsoft.LightSwitch.EntityValidationResultsBuilder)
@@ -759,9 +747,8 @@ Public NotInheritable Class Appointment
             End Function
             
             Private Shared Sub _Author_SetImplementationValue(ByVal instance As Appointment.DetailsClass, ByVal value As Author)
-                ' The lambda writes the implementation side. The CType casts to the Author
-                ' type the value already has.
-                instance.SetImplementationValue(Of Author, Author.DetailsClass)(PropertySetProperties.Author, instance._Author, Sub(i, ev) i.Author = ev, CType(value,LightSwitchApplication.Author))
+                ' The lambda writes the implementation side.
+                instance.SetImplementationValue(Of Author, Author.DetailsClass)(PropertySetProperties.Author, instance._Author, Sub(i, ev) i.Author = ev, value)
             End Sub
             
             Private Shared Sub _Author_Refresh(ByVal instance As Appointment.DetailsClass)

@@ -41,11 +41,9 @@ Public NotInheritable Class Author
     Private ReadOnly Property DataWorkspace() As DataWorkspace
         Get
             ' Walks from this entity's details to its entity set, then to that set's details
-            ' and its data service, to reach the workspace. Each DirectCast throws
-            ' InvalidCastException if an object is not of the named type. The generic
-            ' arguments must therefore stay Author and Author.DetailsClass, matching the class
-            ' declaration.
-            Return DirectCast(DirectCast(DirectCast(DirectCast(Me, Global.Microsoft.LightSwitch.Framework.Base.ObjectWithDetails(Of Author, Author.DetailsClass)).Details, Global.Microsoft.LightSwitch.Details.Framework.Base.EntityDetails(Of Author, Author.DetailsClass)).EntitySet, Global.Microsoft.LightSwitch.Framework.Base.ObjectWithDetails(Of Global.Microsoft.LightSwitch.Framework.EntitySet(Of Author), Global.Microsoft.LightSwitch.Details.Framework.EntitySetDetails(Of Author))).Details.DataService.Details.DataWorkspace, DataWorkspace)
+            ' and its data service, to reach the workspace. The DirectCast throws
+            ' InvalidCastException if the workspace is not this application's DataWorkspace.
+            Return DirectCast(Me.Details.EntitySet.Details.DataService.Details.DataWorkspace, DataWorkspace)
         End Get
     End Property
 
@@ -248,9 +246,7 @@ Public NotInheritable Class Author
         ''' Returns False for every author, so this rule never allows a save while errors exist.
         ''' </summary>
         Private Shared Function __Author_AllowSaveWithErrors(ByVal e As Author) As Boolean
-            Dim result As Boolean
-            result = False
-            Return result
+            Return False
         End Function
 
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.LightSwitch.BuildTasks.CodeGen", "10.0.0.0")> _
@@ -474,10 +470,8 @@ Public NotInheritable Class Author
 
             <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.LightSwitch.BuildTasks.CodeGen", "10.0.0.0")> _
             Private Shared Function _Id_ComputeIsReadOnly(ByVal e As Author) As Boolean
-                Dim result As Boolean
                 ' Always False, so this check never makes Id read-only.
-                result = False
-                Return result
+                Return False
             End Function
             ''' <summary>
             ''' Empty, so this entry adds no per-property rule for Id.
@@ -512,9 +506,7 @@ Public NotInheritable Class Author
             ''' </summary>
             <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.LightSwitch.BuildTasks.CodeGen", "10.0.0.0")> _
             Private Shared Function _FirstName_ComputeIsReadOnly(ByVal e As Author) As Boolean
-                Dim result As Boolean
-                result = False
-                Return result
+                Return False
             End Function
             ''' <summary>
             ''' Empty, so FirstName has no rule of its own here. An empty or missing first name
@@ -546,9 +538,7 @@ Public NotInheritable Class Author
             ''' </summary>
             <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.LightSwitch.BuildTasks.CodeGen", "10.0.0.0")> _
             Private Shared Function _LastName_ComputeIsReadOnly(ByVal e As Author) As Boolean
-                Dim result As Boolean
-                result = False
-                Return result
+                Return False
             End Function
             ''' <summary>
             ''' Empty, so LastName has no rule of its own here. A missing last name yields a
@@ -580,9 +570,7 @@ Public NotInheritable Class Author
             ''' </summary>
             <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.LightSwitch.BuildTasks.CodeGen", "10.0.0.0")> _
             Private Shared Function _Email_ComputeIsReadOnly(ByVal e As Author) As Boolean
-                Dim result As Boolean
-                result = False
-                Return result
+                Return False
             End Function
             ''' <summary>
             ''' Empty, so this entry adds no format or length rule for Email.
@@ -613,9 +601,7 @@ Public NotInheritable Class Author
             ''' </summary>
             <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.LightSwitch.BuildTasks.CodeGen", "10.0.0.0")> _
             Private Shared Function _PhoneNumber_ComputeIsReadOnly(ByVal e As Author) As Boolean
-                Dim result As Boolean
-                result = False
-                Return result
+                Return False
             End Function
             ''' <summary>
             ''' Empty, so this entry adds no format or length rule for PhoneNumber.
@@ -676,7 +662,7 @@ Public NotInheritable Class Author
                 ' Passes both the shared Books Entry and this instance's _Books storage, so
                 ' the relation is read for this author only. The Book.DetailsClass type
                 ' argument must match Book's own details class.
-                Return DirectCast(d, Global.Microsoft.LightSwitch.Details.Framework.Base.EntityDetails(Of Author, Author.DetailsClass)).GetReferencedEntities(Of Book, Book.DetailsClass)(Global.LightSwitchApplication.Author.DetailsClass.PropertySetProperties.Books, d._Books)
+                Return d.GetReferencedEntities(Of Book, Book.DetailsClass)(Global.LightSwitchApplication.Author.DetailsClass.PropertySetProperties.Books, d._Books)
             End Function
 
             <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.LightSwitch.BuildTasks.CodeGen", "10.0.0.0")> _
@@ -695,7 +681,7 @@ Public NotInheritable Class Author
             Private Shared Function _Appointments_GetReferencedEntities(ByVal d As Author.DetailsClass) As Global.System.Collections.Generic.IEnumerable(Of Appointment)
                 ' Same as the Books version, with the Appointments Entry, _Appointments
                 ' storage and Appointment.DetailsClass.
-                Return DirectCast(d, Global.Microsoft.LightSwitch.Details.Framework.Base.EntityDetails(Of Author, Author.DetailsClass)).GetReferencedEntities(Of Appointment, Appointment.DetailsClass)(Global.LightSwitchApplication.Author.DetailsClass.PropertySetProperties.Appointments, d._Appointments)
+                Return d.GetReferencedEntities(Of Appointment, Appointment.DetailsClass)(Global.LightSwitchApplication.Author.DetailsClass.PropertySetProperties.Appointments, d._Appointments)
             End Function
 
             <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.LightSwitch.BuildTasks.CodeGen", "10.0.0.0")> _

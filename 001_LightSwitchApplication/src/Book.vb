@@ -200,8 +200,7 @@ Public NotInheritable Class Book
         Private Shared Function __Book_AllowSaveWithErrors(ByVal e As Book) As Boolean
             ' This answers False for every Book. Any per-book rule for saving with validation
             ' errors belongs here.
-            Dim c As Boolean = False
-            Return c
+            Return False
         End Function
 
         ''' <summary>
@@ -354,8 +353,7 @@ Public NotInheritable Class Book
             ''' Always False, so Id stays editable through the entity like every other field.
             ''' </summary>
             Private Shared Function _Id_ComputeIsReadOnly(ByVal e As Book) As Boolean
-                Dim c As Boolean = False
-                Return c
+                Return False
             End Function
 
             ''' <summary>
@@ -385,8 +383,7 @@ Public NotInheritable Class Book
             End Sub
 
             Private Shared Function _Title_ComputeIsReadOnly(ByVal e As Book) As Boolean
-                Dim c As Boolean = False
-                Return c
+                Return False
             End Function
 
             ''' <summary>
@@ -411,8 +408,7 @@ Public NotInheritable Class Book
             End Sub
 
             Private Shared Function _Description_ComputeIsReadOnly(ByVal e As Book) As Boolean
-                Dim c As Boolean = False
-                Return c
+                Return False
             End Function
 
             Private Shared Sub _Description_Validate(ByVal e As Book, ByVal r As EntityValidationResultsBuilder)
@@ -434,8 +430,7 @@ Public NotInheritable Class Book
             End Sub
 
             Private Shared Function _FrontCoverThumbnail_ComputeIsReadOnly(ByVal e As Book) As Boolean
-                Dim c As Boolean = False
-                Return c
+                Return False
             End Function
 
             Private Shared Sub _FrontCoverThumbnail_Validate(ByVal e As Book, ByVal r As EntityValidationResultsBuilder)
@@ -457,8 +452,7 @@ Public NotInheritable Class Book
             End Sub
 
             Private Shared Function _PublicationDate_ComputeIsReadOnly(ByVal e As Book) As Boolean
-                Dim c As Boolean = False
-                Return c
+                Return False
             End Function
 
             Private Shared Sub _PublicationDate_Validate(ByVal e As Book, ByVal r As EntityValidationResultsBuilder)
@@ -487,8 +481,7 @@ Public NotInheritable Class Book
             End Sub
 
             Private Shared Function _Price_ComputeIsReadOnly(ByVal e As Book) As Boolean
-                Dim c As Boolean = False
-                Return c
+                Return False
             End Function
 
             Private Shared Sub _Price_Validate(ByVal e As Book, ByVal r As EntityValidationResultsBuilder)
@@ -514,8 +507,7 @@ Public NotInheritable Class Book
             End Sub
 
             Private Shared Function _Category_ComputeIsReadOnly(ByVal e As Book) As Boolean
-                Dim c As Boolean = False
-                Return c
+                Return False
             End Function
 
             Private Shared Sub _Category_Validate(ByVal e As Book, ByVal r As EntityValidationResultsBuilder)
@@ -537,8 +529,7 @@ Public NotInheritable Class Book
             End Sub
 
             Private Shared Function _Author_ComputeIsReadOnly(ByVal e As Book) As Boolean
-                Dim c As Boolean = False
-                Return c
+                Return False
             End Function
 
             Private Shared Sub _Author_Validate(ByVal e As Book, ByVal r As EntityValidationResultsBuilder)

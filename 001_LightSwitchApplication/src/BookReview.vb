@@ -68,8 +68,7 @@ Public NotInheritable Class BookReview
         End Sub
 
         Private Shared Function __BookReview_AllowSaveWithErrors(ByVal e As BookReview) As Boolean
-            Dim c As Boolean = False
-            Return c
+            Return False
         End Function
 
         Public Sub New()
@@ -134,8 +133,7 @@ Public NotInheritable Class BookReview
             End Sub
 
             Private Shared Function _Id_ComputeIsReadOnly(ByVal e As BookReview) As Boolean
-                Dim c As Boolean = False
-                Return c
+                Return False
             End Function
 
             Private Shared Sub _Id_Validate(ByVal e As BookReview, ByVal r As EntityValidationResultsBuilder)
@@ -157,8 +155,7 @@ Public NotInheritable Class BookReview
             End Sub
 
             Private Shared Function _Book_ComputeIsReadOnly(ByVal e As BookReview) As Boolean
-                Dim c As Boolean = False
-                Return c
+                Return False
             End Function
 
             Private Shared Sub _Book_Validate(ByVal e As BookReview, ByVal r As EntityValidationResultsBuilder)

@@ -57,8 +57,7 @@ Public NotInheritable Class Employee
         End Sub
 
         Private Shared Function __Employee_AllowSaveWithErrors(ByVal e As Employee) As Boolean
-            Dim c As Boolean = False
-            Return c
+            Return False
         End Function
 
         Public Sub New()
@@ -115,8 +114,7 @@ Public NotInheritable Class Employee
             End Sub
 
             Private Shared Function _Id_ComputeIsReadOnly(ByVal e As Employee) As Boolean
-                Dim c As Boolean = False
-                Return c
+                Return False
             End Function
 
             Private Shared Sub _Id_Validate(ByVal e As Employee, ByVal r As EntityValidationResultsBuilder)
