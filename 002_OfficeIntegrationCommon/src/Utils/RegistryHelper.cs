@@ -17,12 +17,12 @@ namespace OfficeIntegration.Common.Utils
 
             // Splits at the first backslash only, so the hive name and the rest of the path come
             // out as two parts.
-            var relativePath = path.Split( new[] { '\\' }, 2 );
+            var pathParts = path.Split( new[] { '\\' }, 2 );
             RegistryKey rootKey = null;
 
             // Only these three hive names are known; any other leaves rootKey null, so a path with
             // a subkey then throws NullReferenceException and a bare name returns null.
-            switch ( relativePath[ 0 ] )
+            switch ( pathParts[ 0 ] )
             {
                 case "HKEY_CURRENT_USER":
                     // The 64-bit view is forced so a 32-bit process is not redirected to
@@ -37,7 +37,7 @@ namespace OfficeIntegration.Common.Utils
                     break;
             }
 
-            if ( relativePath.Length == 1 )
+            if ( pathParts.Length == 1 )
             {
                 // A bare hive name returns the root key itself, which the caller must dispose.
                 return rootKey;
@@ -48,7 +48,7 @@ namespace OfficeIntegration.Common.Utils
             using ( rootKey )
             {
                 // Returns null when the subkey does not exist.
-                return rootKey.OpenSubKey( relativePath[ 1 ], writable );
+                return rootKey.OpenSubKey( pathParts[ 1 ], writable );
             }
         }
 
